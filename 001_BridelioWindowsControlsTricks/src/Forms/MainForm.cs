@@ -2,7 +2,7 @@ using System;
 using System.Drawing;
 using System.ComponentModel;
 using System.Windows.Forms;
-using Bridelio.Windows.ControlsTricks.Controls;
+using Bridelio.Windows.ControlsTricks;
 
 namespace Bridelio.Windows.ControlsTricks.Forms
 {
@@ -16,7 +16,7 @@ namespace Bridelio.Windows.ControlsTricks.Forms
 		private System.Windows.Forms.Label label1;
 		private System.Windows.Forms.LinkLabel linkLabelExit;
 		private System.Windows.Forms.LinkLabel linkLabelAbout;
-		private Bridelio.Windows.ControlsTricks.Controls.ProcessingControl processingControl;
+		private Bridelio.Windows.ControlsTricks.ProcessingControl processingControl;
 		private System.Windows.Forms.LinkLabel linkLabelFulLScreen;
 		private System.Windows.Forms.LinkLabel linkLabelPopOffOn;
 		private System.ComponentModel.Container components = null;
@@ -34,6 +34,15 @@ namespace Bridelio.Windows.ControlsTricks.Forms
 		public MainForm()
 		{
 			InitializeComponent();
+		}
+
+		/// <summary>
+		/// The main entry point for the application.
+		/// </summary>
+		[STAThread]
+		static void Main()
+		{
+			Application.Run(new MainForm());
 		}
 
 		/// <summary> 
@@ -58,7 +67,7 @@ namespace Bridelio.Windows.ControlsTricks.Forms
 		private void InitializeComponent()
 		{
 			System.Resources.ResourceManager resources = new System.Resources.ResourceManager(typeof(MainForm));
-			this.processingControl = new Bridelio.Windows.ControlsTricks.Controls.ProcessingControl();
+			this.processingControl = new Bridelio.Windows.ControlsTricks.ProcessingControl();
 			this.statusBar1 = new System.Windows.Forms.StatusBar();
 			this.labelDivider = new System.Windows.Forms.Label();
 			this.label1 = new System.Windows.Forms.Label();

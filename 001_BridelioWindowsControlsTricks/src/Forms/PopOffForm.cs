@@ -2,7 +2,7 @@ using System;
 using System.Drawing;
 using System.ComponentModel;
 using System.Windows.Forms;
-using Bridelio.Windows.ControlsTricks.Controls;
+using Bridelio.Windows.ControlsTricks;
 
 namespace Bridelio.Windows.ControlsTricks.Forms
 {

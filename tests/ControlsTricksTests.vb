@@ -55,7 +55,11 @@ Public Class ControlsTricksTests
             Application.DoEvents()
             job(form, Find(Of ProcessingControl)(form, controlName))
         Finally
+            ' A failed job may leave a pop-off open: nothing stays for the next test.
             form.Dispose()
+            For Each openForm In Application.OpenForms.Cast(Of Form).ToList()
+                openForm.Dispose()
+            Next
         End Try
     End Sub
 
@@ -140,7 +144,7 @@ Public Class ControlsTricksTests
                     Assert.Equal("<<<", Find(Of LinkLabel)(form, "linkLabelPopOffOn").Text)
                     Assert.False(Find(Of LinkLabel)(form, "linkLabelFulLScreen").Enabled)
 
-                    form.Location = New Point(form.Left + 40, form.Top + 30)
+                    form.Location = New Point(form.Left - 60, form.Top + 30)
                     Dim x = Math.Min(form.Right + 10, Screen.PrimaryScreen.Bounds.Width - popOff.Width)
                     Assert.Equal(New Point(x, form.Top + form.Height - form.ClientSize.Height), popOff.Location)
 

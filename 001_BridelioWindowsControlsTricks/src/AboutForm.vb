@@ -30,13 +30,15 @@ Namespace Bridelio.Windows.ControlsTricks
         End Sub
 
         ''' <summary>
-        ''' Opens the URL with the browser path from IEPath, quoted so it stays one argument.
+        ''' Opens the URL with the browser path from IEPath, quoted so it stays one argument; without
+        ''' a browser path, the shell opens the URL with its default handler.
         ''' </summary>
         Private Sub LaunchUrl(ByVal url As String)
             ' Enclose in quotes to handle spaces in path
             url = """" + url + """"
 
             Dim si As New ProcessStartInfo(IEPath, url)
+            If si.FileName.Length = 0 Then si = New ProcessStartInfo(url.Trim(""""c))
             Process.Start(si)
         End Sub
 
@@ -53,6 +55,7 @@ Namespace Bridelio.Windows.ControlsTricks
                     Dim key As String = "Software\Microsoft\Windows\CurrentVersion\App Paths\iexplore.exe"
                     regKey = Registry.LocalMachine.OpenSubKey(key)
                     path = CStr(regKey.GetValue(String.Empty, String.Empty))
+                    regKey.Close()
 
                     If path.Length = 0 Then Return path
 

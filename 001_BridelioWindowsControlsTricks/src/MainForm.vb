@@ -20,6 +20,7 @@ Namespace Bridelio.Windows.ControlsTricks
         Private Sub linkLabelAbout_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles linkLabelAbout.LinkClicked
             Dim Form As New AboutForm
             Form.ShowDialog()
+            Form.Dispose()
         End Sub
 
         Private Sub linkLabelFulLScreen_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles linkLabelFulLScreen.LinkClicked
@@ -89,6 +90,8 @@ Namespace Bridelio.Windows.ControlsTricks
             Form.ShowDialog()
             ' ShowDialog blocks, so the layout is restored only after the full screen form closes.
             ResetControlLayout()
+            ' Disposed only once the control is back in this form.
+            Form.Dispose()
         End Sub
 
         Private Sub PopOffControl()

@@ -43,6 +43,7 @@ Namespace Bridelio.Windows.ControlsTricks
             G.SmoothingMode = SmoothingMode.AntiAlias
 
             PaintNextStep(G)
+            G.Dispose()
 
             '' Only one size of control in this sample so no reason to have a back buffer.
             LabelRenderTarget.Invalidate()
@@ -105,7 +106,7 @@ Namespace Bridelio.Windows.ControlsTricks
             While Not OKR
                 Radius = Rand.Next(3, 50)
 
-                Theta = Rand.Next(0, 360) / (Math.PI * 2)
+                Theta = Rand.Next(0, 360) * Math.PI / 180
 
                 Newx = Math.Round(Math.Cos(Theta) * Radius) + LastPosition.X
                 Newy = Math.Round(Math.Sin(Theta) * Radius) + LastPosition.Y

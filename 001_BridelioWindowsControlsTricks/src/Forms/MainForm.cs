@@ -191,6 +191,7 @@ namespace Bridelio.Windows.ControlsTricks.Forms
 		{
 			AboutForm aboutForm = new AboutForm();
 			aboutForm.ShowDialog();
+			aboutForm.Dispose();
 		}
 
 		private void linkLabelExit_LinkClicked(object sender, System.Windows.Forms.LinkLabelLinkClickedEventArgs e)
@@ -360,6 +361,8 @@ namespace Bridelio.Windows.ControlsTricks.Forms
 
 			// reset the layout 
 			ResetControlLayout();
+			// disposed only once the control is back in this form
+			hostForm.Dispose();
 		}
 	}
 }

@@ -74,7 +74,7 @@ Public Class ControlsTricksTests
         Assert.Equal(DockStyle.None, control.Dock)
         Assert.Equal(New Rectangle(0, divider.Bottom, form.ClientSize.Width, Find(Of Control)(form, "statusBar1").Top - divider.Bottom), control.Bounds)
         Assert.Equal(">>>", Find(Of LinkLabel)(form, "linkLabelPopOffOn").Text)
-        Assert.True(Find(Of LinkLabel)(form, "linkLabelFulLScreen").Enabled)
+        Assert.True(Find(Of LinkLabel)(form, "linkLabelFullScreen").Enabled)
     End Sub
 
     <Theory, MemberData(NameOf(Editions))>
@@ -123,12 +123,12 @@ Public Class ControlsTricksTests
                     End Sub
 
                 ' Only the first request shows the notice box.
-                Dim first = ClickAnswering(form, "linkLabelFulLScreen", escape)
+                Dim first = ClickAnswering(form, "linkLabelFullScreen", escape)
                 Assert.Equal(2, first.Count)
                 Assert.IsType(Of FullScreenForm)(first(1))
                 AssertControlHome(form, control)
 
-                Assert.IsType(Of FullScreenForm)(Assert.Single(ClickAnswering(form, "linkLabelFulLScreen", escape)))
+                Assert.IsType(Of FullScreenForm)(Assert.Single(ClickAnswering(form, "linkLabelFullScreen", escape)))
                 AssertControlHome(form, control)
             End Sub)
     End Sub
@@ -142,7 +142,7 @@ Public Class ControlsTricksTests
                     Dim popOff = Application.OpenForms("PopOffForm")
                     Assert.Same(popOff, control.Parent)
                     Assert.Equal("<<<", Find(Of LinkLabel)(form, "linkLabelPopOffOn").Text)
-                    Assert.False(Find(Of LinkLabel)(form, "linkLabelFulLScreen").Enabled)
+                    Assert.False(Find(Of LinkLabel)(form, "linkLabelFullScreen").Enabled)
 
                     form.Location = New Point(form.Left - 60, form.Top + 30)
                     Dim x = Math.Min(form.Right + 10, Screen.PrimaryScreen.Bounds.Width - popOff.Width)

@@ -12,7 +12,7 @@ Namespace Bridelio.Windows.ControlsTricks
         End Sub
 
         Friend WithEvents linkLabelPopOffOn As System.Windows.Forms.LinkLabel
-        Friend WithEvents linkLabelFulLScreen As System.Windows.Forms.LinkLabel
+        Friend WithEvents linkLabelFullScreen As System.Windows.Forms.LinkLabel
         Friend WithEvents linkLabelAbout As System.Windows.Forms.LinkLabel
         Friend WithEvents linkLabelExit As System.Windows.Forms.LinkLabel
         Friend WithEvents label1 As System.Windows.Forms.Label
@@ -29,7 +29,7 @@ Namespace Bridelio.Windows.ControlsTricks
         <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
             Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(MainForm))
             Me.linkLabelPopOffOn = New System.Windows.Forms.LinkLabel()
-            Me.linkLabelFulLScreen = New System.Windows.Forms.LinkLabel()
+            Me.linkLabelFullScreen = New System.Windows.Forms.LinkLabel()
             Me.linkLabelAbout = New System.Windows.Forms.LinkLabel()
             Me.linkLabelExit = New System.Windows.Forms.LinkLabel()
             Me.label1 = New System.Windows.Forms.Label()
@@ -53,19 +53,19 @@ Namespace Bridelio.Windows.ControlsTricks
             Me.linkLabelPopOffOn.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
             Me.linkLabelPopOffOn.VisitedLinkColor = System.Drawing.Color.Blue
             '
-            'linkLabelFulLScreen
+            'linkLabelFullScreen
             '
-            Me.linkLabelFulLScreen.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-            Me.linkLabelFulLScreen.BackColor = System.Drawing.Color.White
-            Me.linkLabelFulLScreen.LinkBehavior = System.Windows.Forms.LinkBehavior.HoverUnderline
-            Me.linkLabelFulLScreen.Location = New System.Drawing.Point(256, 0)
-            Me.linkLabelFulLScreen.Name = "linkLabelFulLScreen"
-            Me.linkLabelFulLScreen.Size = New System.Drawing.Size(64, 28)
-            Me.linkLabelFulLScreen.TabIndex = 14
-            Me.linkLabelFulLScreen.TabStop = True
-            Me.linkLabelFulLScreen.Text = "Full Screen"
-            Me.linkLabelFulLScreen.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
-            Me.linkLabelFulLScreen.VisitedLinkColor = System.Drawing.Color.Blue
+            Me.linkLabelFullScreen.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+            Me.linkLabelFullScreen.BackColor = System.Drawing.Color.White
+            Me.linkLabelFullScreen.LinkBehavior = System.Windows.Forms.LinkBehavior.HoverUnderline
+            Me.linkLabelFullScreen.Location = New System.Drawing.Point(256, 0)
+            Me.linkLabelFullScreen.Name = "linkLabelFullScreen"
+            Me.linkLabelFullScreen.Size = New System.Drawing.Size(64, 28)
+            Me.linkLabelFullScreen.TabIndex = 14
+            Me.linkLabelFullScreen.TabStop = True
+            Me.linkLabelFullScreen.Text = "Full Screen"
+            Me.linkLabelFullScreen.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+            Me.linkLabelFullScreen.VisitedLinkColor = System.Drawing.Color.Blue
             '
             'linkLabelAbout
             '
@@ -141,7 +141,7 @@ Namespace Bridelio.Windows.ControlsTricks
             Me.ClientSize = New System.Drawing.Size(360, 338)
             Me.Controls.Add(Me.ProcessingCtrl)
             Me.Controls.Add(Me.linkLabelPopOffOn)
-            Me.Controls.Add(Me.linkLabelFulLScreen)
+            Me.Controls.Add(Me.linkLabelFullScreen)
             Me.Controls.Add(Me.linkLabelAbout)
             Me.Controls.Add(Me.linkLabelExit)
             Me.Controls.Add(Me.label1)

@@ -23,7 +23,7 @@ Namespace Bridelio.Windows.ControlsTricks
             Form.Dispose()
         End Sub
 
-        Private Sub linkLabelFulLScreen_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles linkLabelFulLScreen.LinkClicked
+        Private Sub linkLabelFullScreen_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles linkLabelFullScreen.LinkClicked
             If Not MessagedOnce Then
                 MessagedOnce = True
 
@@ -103,7 +103,7 @@ Namespace Bridelio.Windows.ControlsTricks
             PositionPopOffForm()
             PopOffFrm.Show()
             ' Full screen stays off while the control is in the pop-off form.
-            linkLabelFulLScreen.Enabled = False
+            linkLabelFullScreen.Enabled = False
         End Sub
 
         Private Sub AddBackControl()
@@ -127,7 +127,7 @@ Namespace Bridelio.Windows.ControlsTricks
             ' Clearing the field lets PopOffControl create a new pop-off next time.
             PopOffFrm = Nothing
             linkLabelPopOffOn.Text = ">>>"
-            linkLabelFulLScreen.Enabled = True
+            linkLabelFullScreen.Enabled = True
             ResetControlLayout()
         End Sub
     End Class

@@ -17,7 +17,7 @@ namespace Bridelio.Windows.ControlsTricks.Forms
 		private System.Windows.Forms.LinkLabel linkLabelExit;
 		private System.Windows.Forms.LinkLabel linkLabelAbout;
 		private Bridelio.Windows.ControlsTricks.ProcessingControl processingControl;
-		private System.Windows.Forms.LinkLabel linkLabelFulLScreen;
+		private System.Windows.Forms.LinkLabel linkLabelFullScreen;
 		private System.Windows.Forms.LinkLabel linkLabelPopOffOn;
 		private System.ComponentModel.Container components = null;
 		// pop-off form
@@ -73,7 +73,7 @@ namespace Bridelio.Windows.ControlsTricks.Forms
 			this.label1 = new System.Windows.Forms.Label();
 			this.linkLabelExit = new System.Windows.Forms.LinkLabel();
 			this.linkLabelAbout = new System.Windows.Forms.LinkLabel();
-			this.linkLabelFulLScreen = new System.Windows.Forms.LinkLabel();
+			this.linkLabelFullScreen = new System.Windows.Forms.LinkLabel();
 			this.linkLabelPopOffOn = new System.Windows.Forms.LinkLabel();
 			this.SuspendLayout();
 			// processingControl
@@ -130,19 +130,19 @@ namespace Bridelio.Windows.ControlsTricks.Forms
 			this.linkLabelAbout.TextAlign = System.Drawing.ContentAlignment.MiddleLeft;
 			this.linkLabelAbout.VisitedLinkColor = System.Drawing.Color.Blue;
 			this.linkLabelAbout.LinkClicked += new System.Windows.Forms.LinkLabelLinkClickedEventHandler(this.linkLabelAbout_LinkClicked);
-			// linkLabelFulLScreen
-			this.linkLabelFulLScreen.Anchor = ( AnchorStyles.Top | AnchorStyles.Right );
-			this.linkLabelFulLScreen.BackColor = System.Drawing.Color.White;
-			this.linkLabelFulLScreen.LinkBehavior = System.Windows.Forms.LinkBehavior.HoverUnderline;
-			this.linkLabelFulLScreen.Location = new System.Drawing.Point(256, 0);
-			this.linkLabelFulLScreen.Name = "linkLabelFulLScreen";
-			this.linkLabelFulLScreen.Size = new System.Drawing.Size(64, 28);
-			this.linkLabelFulLScreen.TabIndex = 7;
-			this.linkLabelFulLScreen.TabStop = true;
-			this.linkLabelFulLScreen.Text = "Full Screen";
-			this.linkLabelFulLScreen.TextAlign = System.Drawing.ContentAlignment.MiddleLeft;
-			this.linkLabelFulLScreen.VisitedLinkColor = System.Drawing.Color.Blue;
-			this.linkLabelFulLScreen.LinkClicked += new System.Windows.Forms.LinkLabelLinkClickedEventHandler(this.linkLabelFulLScreen_LinkClicked);
+			// linkLabelFullScreen
+			this.linkLabelFullScreen.Anchor = ( AnchorStyles.Top | AnchorStyles.Right );
+			this.linkLabelFullScreen.BackColor = System.Drawing.Color.White;
+			this.linkLabelFullScreen.LinkBehavior = System.Windows.Forms.LinkBehavior.HoverUnderline;
+			this.linkLabelFullScreen.Location = new System.Drawing.Point(256, 0);
+			this.linkLabelFullScreen.Name = "linkLabelFullScreen";
+			this.linkLabelFullScreen.Size = new System.Drawing.Size(64, 28);
+			this.linkLabelFullScreen.TabIndex = 7;
+			this.linkLabelFullScreen.TabStop = true;
+			this.linkLabelFullScreen.Text = "Full Screen";
+			this.linkLabelFullScreen.TextAlign = System.Drawing.ContentAlignment.MiddleLeft;
+			this.linkLabelFullScreen.VisitedLinkColor = System.Drawing.Color.Blue;
+			this.linkLabelFullScreen.LinkClicked += new System.Windows.Forms.LinkLabelLinkClickedEventHandler(this.linkLabelFullScreen_LinkClicked);
 			// linkLabelPopOffOn
 			this.linkLabelPopOffOn.Anchor = ( AnchorStyles.Top | AnchorStyles.Right );
 			this.linkLabelPopOffOn.BackColor = System.Drawing.Color.White;
@@ -162,7 +162,7 @@ namespace Bridelio.Windows.ControlsTricks.Forms
 			this.BackColor = System.Drawing.SystemColors.Control;
 			this.ClientSize = new System.Drawing.Size(360, 338);
 			this.Controls.Add(this.linkLabelPopOffOn);
-			this.Controls.Add(this.linkLabelFulLScreen);
+			this.Controls.Add(this.linkLabelFullScreen);
 			this.Controls.Add(this.linkLabelAbout);
 			this.Controls.Add(this.linkLabelExit);
 			this.Controls.Add(this.label1);
@@ -233,7 +233,7 @@ namespace Bridelio.Windows.ControlsTricks.Forms
 			}
 		}
 
-		private void linkLabelFulLScreen_LinkClicked(object sender, System.Windows.Forms.LinkLabelLinkClickedEventArgs e)
+		private void linkLabelFullScreen_LinkClicked(object sender, System.Windows.Forms.LinkLabelLinkClickedEventArgs e)
 		{
 			// message
 			if (!messagedOnce)
@@ -277,7 +277,7 @@ namespace Bridelio.Windows.ControlsTricks.Forms
 			// show the form
 			popOffForm.Show();
 			// disable another control for the sake of selfishness
-			linkLabelFulLScreen.Enabled = false;
+			linkLabelFullScreen.Enabled = false;
 		}
 
 		/// <summary>
@@ -322,7 +322,7 @@ namespace Bridelio.Windows.ControlsTricks.Forms
 			// reset the button
 			linkLabelPopOffOn.Text = ">>>";
 			// enable the other buton
-			linkLabelFulLScreen.Enabled = true;
+			linkLabelFullScreen.Enabled = true;
 			// try and readd the control
 			ResetControlLayout();
 		}

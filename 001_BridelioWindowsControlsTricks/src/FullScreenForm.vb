@@ -19,10 +19,8 @@ Namespace Bridelio.Windows.ControlsTricks
 
             AddControl(ProcessControl)
 
-            Dim Width As Integer = Screen.PrimaryScreen.Bounds.Width
-            Dim Height As Integer = Screen.PrimaryScreen.Bounds.Height
             Me.Location = New Point(0, 0)
-            Me.Size = New Size(Width, Height)
+            Me.Size = New Size(Screen.PrimaryScreen.Bounds.Width, Screen.PrimaryScreen.Bounds.Height)
         End Sub
 
         Private hostedControl As ProcessingControl = Nothing

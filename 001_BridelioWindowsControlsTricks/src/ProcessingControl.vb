@@ -55,11 +55,8 @@ Namespace Bridelio.Windows.ControlsTricks
             G.Clear(LabelRenderTarget.BackColor)
 
             ' The bitmap is scaled to the label, e.g. 800x600 onto 400x300 halves both axes.
-            Dim Clark As Integer = LabelRenderTarget.Width
-            Dim Blah As Integer = LabelRenderTarget.Height
-
             G.InterpolationMode = InterpolationMode.Bilinear
-            G.DrawImage(WorkingImage, 0, 0, Clark, Blah)
+            G.DrawImage(WorkingImage, 0, 0, LabelRenderTarget.Width, LabelRenderTarget.Height)
         End Sub
 
         ''' <summary>

@@ -27,10 +27,10 @@ Namespace Bridelio.Windows.ControlsTricks
             If Not MessagedOnce Then
                 MessagedOnce = True
 
-                Dim Caption As String = "The application will now enter full screen mode. The control you see behind this" & ControlChars.CrLf
-                Caption &= "MessageBox will be transferred to the full screen form. Press <ESCAPE> to return."
+                Dim Message As String = "The application will now enter full screen mode. The control you see behind this" & ControlChars.CrLf
+                Message &= "MessageBox will be transferred to the full screen form. Press <ESCAPE> to return."
 
-                MessageBox.Show(Caption, Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                MessageBox.Show(Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
 
             ShowFullScreenForm()
@@ -62,7 +62,7 @@ Namespace Bridelio.Windows.ControlsTricks
         Private Sub MainForm_Closing(ByVal sender As Object, ByVal e As CancelEventArgs) Handles MyBase.Closing
             ' Closing the pop-off raises its FormClosing, and the handler below puts the control
             ' back into this form.
-            If PopOffFrm Is Nothing = False Then PopOffFrm.Close()
+            If PopOffFrm IsNot Nothing Then PopOffFrm.Close()
         End Sub
 
         Private Sub PositionPopOffForm()

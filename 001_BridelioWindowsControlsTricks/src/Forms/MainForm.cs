@@ -7,7 +7,7 @@ using Bridelio.Windows.ControlsTricks;
 namespace Bridelio.Windows.ControlsTricks.Forms
 {
 	/// <summary>
-	/// Primary form demonstrating use of ProcessCntrols
+	/// Primary form demonstrating use of ProcessingControl
 	/// </summary>
 	public class MainForm : System.Windows.Forms.Form
 	{

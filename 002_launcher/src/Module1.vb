@@ -14,18 +14,18 @@ Module Module1
             ' executable's folder.
             Dim Level As PolicyLevel = SecurityManager.LoadPolicyLevelFromFile(ConfigFile, PolicyLevelType.AppDomain)
 
-            Dim Sess As AppDomain = AppDomain.CreateDomain("SandBoxDomain", MyEvidence)
+            Dim SandBoxDomain As AppDomain = AppDomain.CreateDomain("SandBoxDomain", MyEvidence)
             ' The policy only governs assemblies loaded after this call, so it must stay ahead of
             ' ExecuteAssembly.
-            Sess.SetAppDomainPolicy(Level)
+            SandBoxDomain.SetAppDomainPolicy(Level)
 
-            Sess.ExecuteAssembly(AssemblyFile)
+            SandBoxDomain.ExecuteAssembly(AssemblyFile)
 
         Catch e As Exception
             Console.WriteLine(e.Message)
             Console.WriteLine(e.StackTrace)
         Finally
-            Console.WriteLine(("Hit any key to exit"))
+            Console.WriteLine("Hit any key to exit")
             Console.ReadLine()
         End Try
     End Sub
